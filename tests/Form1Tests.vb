@@ -8,12 +8,12 @@ Public Class Form1Tests
     Public Sub New()
         IO.File.WriteAllLines(modulesFile, {
             "# port address daisy-chain-port channel reading serial",
+            "COM7 1 3 1 0.5 SN-OTHER",
             "COM1 1 0 0 1.5 SN-P0-C0",
             "COM1 1 0 1 2.5 SN-P0-C1",
             "COM1 1 3 0 -7.25 SN-P3-C0",
             "COM1 1 3 1 8 SN-P3-C1",
-            "COM1 1 3 2 9.5 SN-P3-C2",
-            "COM7 1 0 0 0.5 SN-OTHER"})
+            "COM1 1 3 2 9.5 SN-P3-C2"})
         Environment.SetEnvironmentVariable("PACNET_MODULES", modulesFile)
         form.Show()
         Application.DoEvents()
