@@ -64,9 +64,14 @@ Public Class Form1
         Dim channel As Integer
         Dim totalChannel As Integer
         ' Convert.ToInt16 throws on empty or non-numeric text.
-        port = Convert.ToInt16(comboBox_port.Text)
-        channel = Convert.ToInt16(textBox_channelNum.Text)
-        totalChannel = Convert.ToInt16(textBox_totalChannel.Text)
+        Try
+            port = Convert.ToInt16(comboBox_port.Text)
+            channel = Convert.ToInt16(textBox_channelNum.Text)
+            totalChannel = Convert.ToInt16(textBox_totalChannel.Text)
+        Catch ex As FormatException
+            MessageBox.Show("Choose a port and enter the channel and total channel as numbers.")
+            Exit Sub
+        End Try
 
         Dim out_buffer(19) As Byte
 
@@ -88,9 +93,14 @@ Public Class Form1
         Dim port As Integer
         Dim channel As Integer
         Dim totalChannel As Integer
-        port = Convert.ToInt16(comboBox_port.Text)
-        channel = Convert.ToInt16(textBox_channelNum.Text)
-        totalChannel = Convert.ToInt16(textBox_totalChannel.Text)
+        Try
+            port = Convert.ToInt16(comboBox_port.Text)
+            channel = Convert.ToInt16(textBox_channelNum.Text)
+            totalChannel = Convert.ToInt16(textBox_totalChannel.Text)
+        Catch ex As FormatException
+            MessageBox.Show("Choose a port and enter the channel and total channel as numbers.")
+            Exit Sub
+        End Try
         Dim trigger As Integer = 0
         Dim ch As Integer
 

@@ -111,6 +111,14 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub ReadsWithNoPortOrChannelChosenShowAMessage()
+        OpenCom("COM1")
+        For Each name As String In {"button_readAI", "button_readAIAll"}
+            Assert.Equal("Choose a port and enter the channel and total channel as numbers.", ClickForMessage(name))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ReadAIAllPrintsEachChannelWithItsSerialNumber()
         OpenCom("COM1")
         ChooseChannel("3", "0", "3")
