@@ -114,8 +114,8 @@ Public Class Form1
         For ch = 0 To totalChannel - 1
             PAC_IO.ReadAISensorSerialNumber(hPort, PAC_IO.PAC_REMOTE_IO(1), port, ch, out_buffer, 20)
 
-            ' The serial number is zero-terminated inside the 20-byte buffer, so only the bytes
-            ' before the first zero byte become text.
+            ' Only the bytes before the first zero byte become text; all 20 when there is none.
+            length = 20
             Dim j As Integer = 0
             While j < 20
                 If (out_buffer(j) = 0) Then
