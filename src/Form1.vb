@@ -101,6 +101,7 @@ Public Class Form1
             MessageBox.Show("Choose a port and enter the channel and total channel as numbers.")
             Exit Sub
         End Try
+        If totalChannel > 20 Then ReDim aiValues(totalChannel - 1)
         Dim trigger As Integer = 0
         Dim ch As Integer
 
@@ -108,8 +109,8 @@ Public Class Form1
         Dim sersorVal As String = ""
         Dim length As Integer = 0
 
-        ' The 20 passed here must match the size of aiValues, which holds indices 0 to 19.
-        PAC_IO.ReadAIAllExt(hPort, PAC_IO.PAC_DAISY_CHAIN_WIRING_MODULE_PORT(PAC_IO.PAC_REMOTE_IO(1), port), aiValues, 20, trigger)
+        ' aiValues holds 20 channels, or Total Channel when that is more; its length is the count read.
+        PAC_IO.ReadAIAllExt(hPort, PAC_IO.PAC_DAISY_CHAIN_WIRING_MODULE_PORT(PAC_IO.PAC_REMOTE_IO(1), port), aiValues, aiValues.Length, trigger)
 
         For ch = 0 To totalChannel - 1
             PAC_IO.ReadAISensorSerialNumber(hPort, PAC_IO.PAC_REMOTE_IO(1), port, ch, out_buffer, 20)
