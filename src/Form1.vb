@@ -113,6 +113,8 @@ Public Class Form1
         PAC_IO.ReadAIAllExt(hPort, PAC_IO.PAC_DAISY_CHAIN_WIRING_MODULE_PORT(PAC_IO.PAC_REMOTE_IO(1), port), aiValues, aiValues.Length, trigger)
 
         For ch = 0 To totalChannel - 1
+            ' A read that fails leaves the buffer as it was: clear it, so no other channel's number shows.
+            out_buffer(0) = 0
             PAC_IO.ReadAISensorSerialNumber(hPort, PAC_IO.PAC_REMOTE_IO(1), port, ch, out_buffer, 20)
 
             ' Only the bytes before the first zero byte become text; all 20 when there is none.

@@ -121,7 +121,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub ReadAIAllPrintsEachChannelWithItsSerialNumber()
         OpenCom("COM1")
-        ChooseChannel("3", "0", "3")
+        ChooseChannel("3", "0", "4")
         Dim output As New IO.StringWriter()
         Dim console As IO.TextWriter = System.Console.Out
         System.Console.SetOut(output)
@@ -133,6 +133,7 @@ Public Class Form1Tests
         Assert.Equal(String.Join(Environment.NewLine, {
             "channel 0 ,value : " & CStr(CSng(-7.25)) & " [ SN-P3-C0 ]",
             "channel 1 ,value : 8 [ SN-P3-C1 ]",
-            "channel 2 ,value : " & CStr(CSng(9.5)) & " [ SN-P3-C2 ]", ""}), output.ToString())
+            "channel 2 ,value : " & CStr(CSng(9.5)) & " [ SN-P3-C2 ]",
+            "channel 3 ,value : 0 [  ]", ""}), output.ToString())
     End Sub
 End Class
