@@ -56,6 +56,11 @@ Public Class Form1
 
     End Sub
 
+    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Close COM is enabled while the port is open.
+        If btnCloseCOM.Enabled Then UART.Close(hPort)
+    End Sub
+
     Private Sub button_readAI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_readAI.Click
         Dim aiValue As Single
         aiValue = 0
